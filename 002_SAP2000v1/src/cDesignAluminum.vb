@@ -43,3 +43,15 @@ Public Interface cDesignAluminum
     <DispId(19)> Function VerifySections(ByRef NumberItems As Integer, ByRef MyName() As String) As Integer
 
 End Interface
+
+''' <summary>
+''' Design preference calibration for the 2000 ASD aluminum code. No member is called yet.
+''' </summary>
+Public Interface cDAlAA_ASD_2000
+End Interface
+
+''' <summary>
+''' Design preference calibration for the 2000 LRFD aluminum code. No member is called yet.
+''' </summary>
+Public Interface cDAlAA_LRFD_2000
+End Interface

@@ -53,3 +53,15 @@ Public Interface cDesignColdFormed
     <DispId(19)> Function VerifySections(ByRef NumberItems As Integer, ByRef MyName() As String) As Integer
 
 End Interface
+
+''' <summary>
+''' Design preference calibration for the 1996 ASD cold-formed code. No member is called yet.
+''' </summary>
+Public Interface cDCdAISI_ASD96
+End Interface
+
+''' <summary>
+''' Design preference calibration for the 1996 LRFD cold-formed code. No member is called yet.
+''' </summary>
+Public Interface cDCdAISI_LRFD96
+End Interface

@@ -91,7 +91,7 @@ Public Class ConnectCSiPrograms
                                 program2Path = ofp2.FileName
                                 etabsObj = etabsHelp.CreateObject(program2Path)
                                 'Convert
-                                Dim convertSapToEtabs As New SAPtoETABS()
+                                Dim convertSapToEtabs As New ConnectSAP2000andETABS.SAPtoETABS()
                                 ' The converter takes the source object first, then the target,
                                 ' then the model path chosen in the second dialog.
                                 convertSapToEtabs.Convert(sapObj, etabsObj, filePath1)

@@ -1,7 +1,7 @@
 Public Class LaunchForm
 
     ' create an instance of the objects
-    Private connect1 As ConnectZenleLixPrograms
+    Private connect1 As ConnectCSiPrograms
 
 
     ''' <summary>
@@ -9,10 +9,10 @@ Public Class LaunchForm
     ''' </summary>
     Public Sub New()
         InitializeComponent()
-        'Attempt to Create an instance of the ConnectZenleLixPrograms object
+        'Attempt to Create an instance of the ConnectCSiPrograms object
         Try
-            ' create an instance of the ConnectZenleLixPrograms object
-            connect1 = New ConnectZenleLixPrograms
+            ' create an instance of the ConnectCSiPrograms object
+            connect1 = New ConnectCSiPrograms
         Catch ex As Exception
             MsgBox(String.Format("An error occured while starting the program.{0}", Environment.NewLine) & "Error Message: " & ex.Message)
         End Try

@@ -14,7 +14,7 @@ Public Class SAPtoETABS
     ''' <summary>
     ''' The extension given to the saved output file, which takes the input's folder and base name.
     ''' </summary>
-    Private outFileExt As String = ".sdb"
+    Private outFileExt As String = ".edb"
     ''' <summary>
     ''' Collects rename messages from TransferLine and TransferLink.
     ''' </summary>
@@ -672,6 +672,7 @@ Public Class SAPtoETABS
         Dim Temp_GUID As String
         Dim Temp_R As Double
         Dim matType As CSiAPIv1.eMatType
+        Dim matColor As Int32, matNotes As String, matGUID As String
         retVal = False
         ' When the older getter is used, Temp_R stays 0.0. Any radius-taking setter below then
         ' receives 0.0.
@@ -682,7 +683,7 @@ Public Class SAPtoETABS
         End If
         If retError = 0 Then
             'Add frame section definition from input model to output model
-            retError = myInputModel.PropMaterial.GetMaterial(Temp_MatProp, matType, Temp_TColor, Temp_TNotes, Temp_GUID)
+            retError = myInputModel.PropMaterial.GetMaterial(Temp_MatProp, matType, matColor, matNotes, matGUID)
             ' The output setter depends on the material of the section. Steel and concrete have
             ' their own setters, and every other material uses the generic angle call.
             Select Case matType
@@ -719,13 +720,14 @@ Public Class SAPtoETABS
         Dim Temp_TNotes As String
         Dim Temp_GUID As String
         Dim matType As CSiAPIv1.eMatType
+        Dim matColor As Int32, matNotes As String, matGUID As String
         If SAPFrameSectionRadiusAvailable = True Then
             retError = myInputModel.PropFrame.GetTube_1(MyName, Temp_FileName, Temp_MatProp, Temp_T3, Temp_T2, Temp_Tf, Temp_Tw, Temp_R, Temp_TColor, Temp_TNotes, Temp_GUID)
         Else
             retError = myInputModel.PropFrame.GetTube(MyName, Temp_FileName, Temp_MatProp, Temp_T3, Temp_T2, Temp_Tf, Temp_Tw, Temp_TColor, Temp_TNotes, Temp_GUID)
         End If
         If retError = 0 Then
-            retError = myInputModel.PropMaterial.GetMaterial(Temp_MatProp, matType, Temp_TColor, Temp_TNotes, Temp_GUID)
+            retError = myInputModel.PropMaterial.GetMaterial(Temp_MatProp, matType, matColor, matNotes, matGUID)
             ' Concrete tubes become concrete boxes. Every other material takes the tube setter,
             ' with radius when the output supports it.
             If matType = CSiAPIv1.eMatType.Concrete Then
@@ -924,6 +926,7 @@ Public Class SAPtoETABS
         Dim Temp_FileName As String
         Dim Temp_MatProp As String
         Dim matType As CSiAPIv1.eMatType
+        Dim matColor As Int32, matNotes As String, matGUID As String
         Dim Temp_Dia As Double
         Dim Temp_TP As Double
         Dim Temp_TColor As Int32
@@ -931,7 +934,7 @@ Public Class SAPtoETABS
         Dim Temp_GUID As String
         retError = myInputModel.PropFrame.GetPipe(MyName, Temp_FileName, Temp_MatProp, Temp_Dia, Temp_TP, Temp_TColor, Temp_TNotes, Temp_GUID)
         If retError = 0 Then
-            myInputModel.PropMaterial.GetMaterial(Temp_MatProp, matType, Temp_TColor, Temp_TNotes, Temp_GUID)
+            myInputModel.PropMaterial.GetMaterial(Temp_MatProp, matType, matColor, matNotes, matGUID)
             ' Concrete pipes use the concrete setter. All other materials use SetPipe.
             If matType = CSiAPIv1.eMatType.Concrete Then
                 retError = myOutputModel.PropFrame.SetConcretePipe(MyName, Temp_MatProp, Temp_Dia, Temp_TP, Temp_TColor, Temp_TNotes, Temp_GUID)
@@ -974,6 +977,7 @@ Public Class SAPtoETABS
         Dim Temp_TNotes As String
         Dim Temp_GUID As String
         Dim matType As CSiAPIv1.eMatType
+        Dim matColor As Int32, matNotes As String, matGUID As String
         retVal = False
         ' Temp_R and Temp_Mirror2 are filled only when both input flags are set.
         If SAPFrameSectionRadiusAvailable = True And SAPFrameSectionMirrorAvailable = True Then
@@ -982,7 +986,7 @@ Public Class SAPtoETABS
             retError = myInputModel.PropFrame.GetTee(MyName, Temp_FileName, Temp_MatProp, Temp_T3, Temp_T2, Temp_TF, Temp_TW, Temp_TColor, Temp_TNotes, Temp_GUID)
         End If
         If retError = 0 Then
-            retError = myInputModel.PropMaterial.GetMaterial(Temp_MatProp, matType, Temp_TColor, Temp_TNotes, Temp_GUID)
+            retError = myInputModel.PropMaterial.GetMaterial(Temp_MatProp, matType, matColor, matNotes, matGUID)
             Select Case matType
                 Case CSiAPIv1.eMatType.Steel
                     If ETABSFrameSectionRadiusAvailable = True And ETABSFrameSectionMirrorAvailable = True Then

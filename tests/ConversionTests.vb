@@ -1,50 +1,124 @@
 ''' <summary>
 ''' Each conversion runs as the launch window runs it after its three dialogs: both stand-in
 ''' programs are started through their API libraries' Helper.CreateObject, then the converter's
-''' Convert reads the input file and saves the converted model beside it.
+''' Convert opens the model file and saves the converted model beside it. Model lines are written
+''' here with "\t" between their fields.
 ''' </summary>
 Public Class ConversionTests
 
-    Friend Shared ReadOnly Root As String = Path.GetFullPath(Path.Combine(AppContext.BaseDirectory, "..", "..", "..", ".."))
+    Private Shared ReadOnly Root As String = Path.GetFullPath(Path.Combine(AppContext.BaseDirectory, "..", "..", "..", ".."))
 
-    Friend Shared Function Program(name As String, folder As String) As String
+    Private Shared Function Program(name As String, folder As String) As String
         Return Path.Combine(Root, "out", "Computers and Structures", folder, name & ".exe")
     End Function
 
     ''' <summary>
-    ''' Copies a shipped model (or writes lines given) into a new folder and converts it; returns
-    ''' the lines of the saved output.
+    ''' Converts a shipped example, with extra lines added, in a folder of its own; checks that the
+    ''' input is left as it was and returns the input's lines and the saved output's lines.
     ''' </summary>
-    Friend Shared Function Convert(direction As String, model As String, Optional extra As String() = Nothing, Optional sapVersion As Double = 1.028, Optional etabsVersion As Double = 1.028) As String()
-        Dim dir As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString())
-        Directory.CreateDirectory(dir)
-        Dim input As String = Path.Combine(dir, model)
-        File.WriteAllLines(input, File.ReadAllLines(Path.Combine(Root, "stubs", "models", model)).Concat(If(extra, {})))
+    Private Shared Function Convert(model As String, Optional extra As String() = Nothing, Optional sapVersion As Double = 1.028, Optional etabsVersion As Double = 1.028) As (Input As String(), Output As String())
+        Dim input As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString(), model)
+        Directory.CreateDirectory(Path.GetDirectoryName(input))
+        File.WriteAllLines(input, File.ReadAllLines(Path.Combine(Root, "stubs", "models", model)).Concat(If(extra, {}).Select(Function(l) l.Replace("\t", vbTab))))
+        Dim before As String() = File.ReadAllLines(input)
         Dim sapObj As SAP2000v1.cOAPI = New SAP2000v1.Helper().CreateObject(Program("SAP2000", "SAP2000 21"))
         Dim etabsObj As ETABSv17.cOAPI = New ETABSv17.Helper().CreateObject(Program("ETABS", "ETABS 17"))
         CObj(Runtime.Remoting.RemotingServices.GetRealProxy(sapObj)).Store.OAPIVersion = sapVersion
         CObj(Runtime.Remoting.RemotingServices.GetRealProxy(etabsObj)).Store.OAPIVersion = etabsVersion
-        If direction = "SAPtoETABS" Then
-            Dim converter As New ConnectSAP2000andETABS.SAPtoETABS()
-            converter.Convert(sapObj, etabsObj, input)
+        If input.EndsWith(".sdb") Then
+            Dim toETABS As New ConnectSAP2000andETABS.SAPtoETABS()
+            toETABS.Convert(sapObj, etabsObj, input)
         Else
-            Dim converter As New ConnectSAP2000andETABS.ETABStoSAP()
-            converter.Convert(etabsObj, sapObj, input)
+            Dim toSAP As New ConnectSAP2000andETABS.ETABStoSAP()
+            toSAP.Convert(etabsObj, sapObj, input)
         End If
-        Dim output As String = Path.ChangeExtension(input, If(direction = "SAPtoETABS", ".edb", ".sdb"))
-        Return File.ReadAllLines(output)
+        Assert.Equal(before, File.ReadAllLines(input))
+        Return (before, File.ReadAllLines(Path.ChangeExtension(input, If(input.EndsWith(".sdb"), ".edb", ".sdb"))))
     End Function
+
+    ''' <summary>
+    ''' An output line starts with these fields.
+    ''' </summary>
+    Private Shared Sub AssertHas(model As (Input As String(), Output As String()), fields As String)
+        Assert.Contains(model.Output, Function(l) l.StartsWith(fields.Replace("\t", vbTab)))
+    End Sub
+
+    ''' <summary>
+    ''' Every input line but the area ones stands at the start of an output line: the materials
+    ''' with their mechanical data, the sections, points, frames between their points, the link and
+    ''' the loads.
+    ''' </summary>
+    Private Shared Sub AssertCarriedOver(input As IEnumerable(Of String), output As String())
+        For Each line In input.Where(Function(l) Not l.StartsWith("PropArea.") AndAlso Not l.StartsWith("AreaObj.AddByPoint"))
+            Assert.Contains(output, Function(l) l.StartsWith(line))
+        Next
+    End Sub
 
     <Fact>
     Public Sub SAP2000ModelBecomesETABSModel()
-        Dim lines As String() = Convert("SAPtoETABS", "PortalSAP.sdb")
-        File.WriteAllLines("/tmp/sap2etabs.txt", lines)
+        Dim model = Convert("PortalSAP.sdb")
+        AssertCarriedOver(model.Input, model.Output)
+        AssertHas(model, "AreaObj.AddByPoint\tNumberPoints=4\tPoint=2;4;5;6\tName=F1\t")
+        AssertHas(model, "PropArea.SetSlab\tName=SHELL8_Slab\tSlabType=Slab\tShellType=ShellThin\tMatProp=4000Psi\tThickness=8\t")
+        AssertHas(model, "AreaObj.SetProperty\tName=F1\tPropName=SHELL8_Slab\t")
     End Sub
 
     <Fact>
     Public Sub ETABSModelBecomesSAP2000Model()
-        Dim lines As String() = Convert("ETABStoSAP", "PortalETABS.edb")
-        File.WriteAllLines("/tmp/etabs2sap.txt", lines)
+        Dim model = Convert("PortalETABS.edb")
+        AssertCarriedOver(model.Input, model.Output)
+        AssertHas(model, "AreaObj.AddByPoint\tNumberPoints=4\tPoint=1;2;6;7\tName=W1\t")
+        AssertHas(model, "PropArea.SetShell_1\tName=WALL8\tShellType=1\tIncludeDrillingDOF=False\tMatProp=4000Psi\tMatAng=0\tThickness=8\tBending=8\t")
+        AssertHas(model, "AreaObj.SetProperty\tName=W1\tPropName=WALL8\t")
+    End Sub
+
+    ''' <summary>
+    ''' From version 1.028 a program reads and writes a channel with radius and mirror; from 1.026
+    ''' the output writes it with mirror only, and below that with neither.
+    ''' </summary>
+    <Theory>
+    <InlineData(1.028, 1.028, "SetChannel_2\tName=C8\tMatProp=A992Fy50\tT3=8\tT2=2.5\tTf=0.4\tTw=0.3\tR=0.2\tMirror=True\t")>
+    <InlineData(1.027, 1.026, "SetChannel_1\tName=C8\tMatProp=A992Fy50\tT3=8\tT2=2.5\tTf=0.4\tTw=0.3\tMirror=False\t")>
+    <InlineData(1.028, 1.025, "SetChannel\tName=C8\tMatProp=A992Fy50\tT3=8\tT2=2.5\tTf=0.4\tTw=0.3\tColor")>
+    Public Sub VersionsChooseSectionFunctions(sapVersion As Double, etabsVersion As Double, expected As String)
+        Dim channel As String = "\tName=C8\tMatProp=A992Fy50\tT3=8\tT2=2.5\tTf=0.4\tTw=0.3\t"
+        Dim model = Convert("PortalSAP.sdb", {"PropFrame.SetChannel" & channel & "Color=-1", "PropFrame.SetChannel_2" & channel & "R=0.2\tMirror=True\tColor=-1"}, sapVersion, etabsVersion)
+        AssertHas(model, "PropFrame." & expected)
+        Assert.Single(model.Output, Function(l) l.Contains("Name=C8"))
+    End Sub
+
+    ''' <summary>
+    ''' Each area takes its shell property's "_Slab" or "_Wall" twin by its orientation, and the
+    ''' twins that no area uses are deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub AreaSectionFollowsOrientationAndUnusedOnesGo()
+        Dim model = Convert("PortalSAP.sdb", {"PropArea.SetShell_1\tName=SHELL4\tShellType=2\tIncludeDrillingDOF=False\tMatProp=4000Psi\tMatAng=0\tThickness=4\tBending=4", "AreaObj.SetProperty\tName=W1\tPropName=SHELL4"})
+        AssertHas(model, "AreaObj.SetProperty\tName=F1\tPropName=SHELL8_Slab\t")
+        AssertHas(model, "AreaObj.SetProperty\tName=W1\tPropName=SHELL4_Wall\t")
+        Assert.Equal({"SHELL8_Slab", "SHELL4_Wall"}, model.Output.Where(Function(l) l.StartsWith("PropArea.")).Select(Function(l) l.Split(vbTab(0))(1).Substring(5)))
+    End Sub
+
+    ''' <summary>
+    ''' A frame's springs are summed by local axis into one line spring property: one along local
+    ''' 2, one along local 1, and one along global Z, which is local 2 of a horizontal beam.
+    ''' </summary>
+    <Fact>
+    Public Sub FrameSpringsSumIntoLineSpring()
+        Dim spring As String = "FrameObj.SetSpring\tName=B1\tSpringType=1\tK={0}\tSimpleType=1\tLinkProp=\tLocalOneType={1}\tDir={2}\tAng=0\tVec={3}\tVecAng=0\tReplace=False\tCSys={4}"
+        Dim model = Convert("PortalSAP.sdb", {String.Format(spring, 5, 1, 2, "0;0;0", "Local"), String.Format(spring, 3, 1, 1, "0;0;0", "Local"), String.Format(spring, 7, 3, 0, "0;0;1", "GLOBAL")})
+        AssertHas(model, "PropLineSpring.SetLineSpringProp\tName=Line_SpringB1\tU1=3\tU2=12\tU3=0\t")
+        AssertHas(model, "FrameObj.SetSpringAssignment\tName=B1\tSpringProp=Line_SpringB1\t")
+    End Sub
+
+    ''' <summary>
+    ''' A frame whose points can't be read is left out, and the rest of the model converts.
+    ''' </summary>
+    <Fact>
+    Public Sub UnreadableItemIsSkipped()
+        Dim model = Convert("PortalSAP.sdb", {"FrameObj.SetLocalAxes\tName=F9\tAng=0"})
+        Assert.DoesNotContain(model.Output, Function(l) l.StartsWith("FrameObj.AddByPoint") AndAlso l.Contains("Name=F9"))
+        AssertCarriedOver(model.Input.Take(model.Input.Length - 1), model.Output)
     End Sub
 
 End Class

@@ -54,22 +54,19 @@ Public Class ConversionTests
         Next
     End Sub
 
-    <Fact>
-    Public Sub SAP2000ModelBecomesETABSModel()
-        Dim model = Convert("PortalSAP.sdb")
+    ''' <summary>
+    ''' SAP2000 to ETABS, then ETABS to SAP2000: besides what is carried over as it stands, the
+    ''' areas come across with their points and property.
+    ''' </summary>
+    <Theory>
+    <InlineData("PortalSAP.sdb", "AreaObj.AddByPoint\tNumberPoints=4\tPoint=2;4;5;6\tName=F1\t", "PropArea.SetSlab\tName=SHELL8_Slab\tSlabType=Slab\tShellType=ShellThin\tMatProp=4000Psi\tThickness=8\t", "AreaObj.SetProperty\tName=F1\tPropName=SHELL8_Slab\t")>
+    <InlineData("PortalETABS.edb", "AreaObj.AddByPoint\tNumberPoints=4\tPoint=1;2;6;7\tName=W1\t", "PropArea.SetShell_1\tName=WALL8\tShellType=1\tIncludeDrillingDOF=False\tMatProp=4000Psi\tMatAng=0\tThickness=8\tBending=8\t", "AreaObj.SetProperty\tName=W1\tPropName=WALL8\t")>
+    Public Sub ModelConvertsToTheOtherProgram(input As String, ParamArray areaLines As String())
+        Dim model = Convert(input)
         AssertCarriedOver(model.Input, model.Output)
-        AssertHas(model, "AreaObj.AddByPoint\tNumberPoints=4\tPoint=2;4;5;6\tName=F1\t")
-        AssertHas(model, "PropArea.SetSlab\tName=SHELL8_Slab\tSlabType=Slab\tShellType=ShellThin\tMatProp=4000Psi\tThickness=8\t")
-        AssertHas(model, "AreaObj.SetProperty\tName=F1\tPropName=SHELL8_Slab\t")
-    End Sub
-
-    <Fact>
-    Public Sub ETABSModelBecomesSAP2000Model()
-        Dim model = Convert("PortalETABS.edb")
-        AssertCarriedOver(model.Input, model.Output)
-        AssertHas(model, "AreaObj.AddByPoint\tNumberPoints=4\tPoint=1;2;6;7\tName=W1\t")
-        AssertHas(model, "PropArea.SetShell_1\tName=WALL8\tShellType=1\tIncludeDrillingDOF=False\tMatProp=4000Psi\tMatAng=0\tThickness=8\tBending=8\t")
-        AssertHas(model, "AreaObj.SetProperty\tName=W1\tPropName=WALL8\t")
+        For Each line In areaLines
+            AssertHas(model, line)
+        Next
     End Sub
 
     ''' <summary>

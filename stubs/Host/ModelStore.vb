@@ -82,7 +82,7 @@ Public Class ModelStore
             Case "GetDatabaseUnits"
                 Return If(Find("", "", "InitializeNewModel").LastOrDefault()?.Field("Units"), "0")
             Case "GetPresentUnits"
-                Return If(If(Find("", "", "SetPresentUnits").LastOrDefault(), Find("", "", "InitializeNewModel").LastOrDefault())?.Field("Units"), "0")
+                Return PresentUnits()
             Case "GetNameList"
                 Dim names As List(Of String) = ItemsOf(collection)
                 args(0) = names.Count
@@ -96,7 +96,7 @@ Public Class ModelStore
         Select Case name
             Case "Delete"
                 If Used(item) Then Return 1
-                records.RemoveAll(Function(r) r.Collection = collection AndAlso r.Item = item)
+                records.RemoveAll(AddressOf Find(collection, item, Nothing).Contains)
                 ItemsOf(collection).Remove(item)
                 Return 0
             Case "GetTemp"
@@ -115,7 +115,7 @@ Public Class ModelStore
                 args(2) = If(rec.Field("MyOption") = "2", value, value / g)
                 Return 0
             Case "GetTypeOAPI"
-                Return TypeOf_(collection, item, ps, args)
+                Return PropertyType(collection, item, ps, args)
             Case "GetDesignOrientation"
                 Dim axes()() As Double = LocalAxes(collection, item)
                 args(1) = ToType(If(Math.Abs(axes(2)(2)) < 0.000001, "Wall", "Floor"), ps(1).ParameterType)
@@ -224,7 +224,7 @@ Public Class ModelStore
     ''' A property's type follows from the Set function that defined it; a material's from
     ''' SetMaterial, its symmetry from the SetMP function that gave its mechanical data.
     ''' </summary>
-    Private Function TypeOf_(collection As String, item As String, ps() As ParameterInfo, args() As Object) As Object
+    Private Function PropertyType(collection As String, item As String, ps() As ParameterInfo, args() As Object) As Object
         Dim own As List(Of Record) = Find(collection, item, Nothing)
         Dim found As Integer = 0
         If collection = "PropMaterial" Then
@@ -302,12 +302,15 @@ Public Class ModelStore
         Return {u(0) * Math.Cos(angle) + v(0) * Math.Sin(angle), u(1) * Math.Cos(angle) + v(1) * Math.Sin(angle), u(2) * Math.Cos(angle) + v(2) * Math.Sin(angle)}
     End Function
 
+    Private Function PresentUnits() As String
+        Return If(If(Find("", "", "SetPresentUnits").LastOrDefault(), Find("", "", "InitializeNewModel").LastOrDefault())?.Field("Units"), "0")
+    End Function
+
     ''' <summary>
     ''' g in the length unit of the present units, whose name reads force_length_temperature.
     ''' </summary>
     Private Function Gravity() As Double
-        Dim units As String = If(If(Find("", "", "SetPresentUnits").LastOrDefault(), Find("", "", "InitializeNewModel").LastOrDefault())?.Field("Units"), "")
-        Select Case If(units.Split("_"c).Skip(1).FirstOrDefault(), "in")
+        Select Case PresentUnits().Split("_"c).Skip(1).FirstOrDefault()
             Case "ft" : Return 32.174049
             Case "m" : Return 9.80665
             Case "cm" : Return 980.665

@@ -183,8 +183,7 @@ Public Class ModelStore
     ''' the object's list, one array element each. Returns 1 when nothing is stored.
     ''' </summary>
     Private Function Fetch(collection As String, item As String, x As String, ps() As ParameterInfo, args() As Object) As Object
-        Dim entries As List(Of Record) = Find(collection, item, "Set" & x)
-        If entries.Count = 0 AndAlso readFromAdd.Contains(x) Then entries = records.Where(Function(r) r.Collection = collection AndAlso String.Equals(r.Item, item, StringComparison.OrdinalIgnoreCase) AndAlso r.Method.StartsWith("Add")).ToList()
+        Dim entries As List(Of Record) = Stored(collection, item, x)
         If entries.Count = 0 Then Return 1
         Dim isList As Boolean = ps.Any(Function(p) p.Name = "NumberItems" AndAlso p.ParameterType.IsByRef)
         If Not isList Then entries = {entries.Last()}.ToList()
@@ -208,6 +207,15 @@ Public Class ModelStore
             End If
         Next
         Return 0
+    End Function
+
+    ''' <summary>
+    ''' What GetX reads: the object's SetX records, else for some getters its Add record.
+    ''' </summary>
+    Private Function Stored(collection As String, item As String, x As String) As List(Of Record)
+        Dim entries As List(Of Record) = Find(collection, item, "Set" & x)
+        If entries.Count = 0 AndAlso readFromAdd.Contains(x) Then entries = Find(collection, item, Nothing).Where(Function(r) r.Method.StartsWith("Add")).ToList()
+        Return entries
     End Function
 
     Private Function FieldOrPart(rec As Record, name As String) As String
@@ -247,8 +255,7 @@ Public Class ModelStore
     ''' Whether an area object uses the area property.
     ''' </summary>
     Private Function Used(prop As String) As Boolean
-        Return ItemsOf("AreaObj").Any(Function(area) String.Equals(
-            If(Find("AreaObj", area, "SetProperty").LastOrDefault(), Find("AreaObj", area, "AddByPoint").LastOrDefault())?.Field("PropName"), prop, StringComparison.OrdinalIgnoreCase))
+        Return ItemsOf("AreaObj").Any(Function(area) String.Equals(Stored("AreaObj", area, "Property").LastOrDefault()?.Field("PropName"), prop, StringComparison.OrdinalIgnoreCase))
     End Function
 
     ''' <summary>

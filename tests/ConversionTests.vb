@@ -70,6 +70,19 @@ Public Class ConversionTests
     End Sub
 
     ''' <summary>
+    ''' An auto select section, made in the second pass, keeps its stiffness modifiers, and a
+    ''' coupled point spring, read in the point's local axes, is written in local axes.
+    ''' </summary>
+    <Theory>
+    <InlineData("PortalSAP.sdb")>
+    <InlineData("PortalETABS.edb")>
+    Public Sub SecondPassSectionModifiersAndCoupledSpringsCarryOver(input As String)
+        Dim model = Convert(input, {"PropFrame.SetAutoSelectSteel\tName=AUTO1\tNumberSections=2\tSectName=W14X90;HSS8X8\tAutoStartSection=W14X90\tNotes=\tGUID=", "PropFrame.SetModifiers\tName=AUTO1\tValue=1;1;1;0.5;1;1;1;1;1", "PointObj.SetSpringCoupled\tName=2\tK=1;0;0;0;0;0;2;0;0;0;0;3;0;0;0;4;0;0;5;0;6\tItemType=Objects\tIsLocalCSys=True"})
+        AssertHas(model, "PropFrame.SetModifiers\tName=AUTO1\tValue=1;1;1;0.5;1;1;1;1;1")
+        AssertHas(model, "PointObj.SetSpringCoupled\tName=2\tK=1;0;0;0;0;0;2;0;0;0;0;3;0;0;0;4;0;0;5;0;6\tItemType=Objects\tIsLocalCSys=True")
+    End Sub
+
+    ''' <summary>
     ''' From version 1.028 a program reads and writes a channel with radius and mirror; from 1.026
     ''' the output writes it with mirror only, and below that with neither.
     ''' </summary>
@@ -85,15 +98,17 @@ Public Class ConversionTests
     End Sub
 
     ''' <summary>
-    ''' Each area takes its shell property's "_Slab" or "_Wall" twin by its orientation, and the
-    ''' twins that no area uses are deleted.
+    ''' Each area takes its shell or plane property's "_Slab" or "_Wall" twin by its orientation,
+    ''' and the twins that no area uses are deleted.
     ''' </summary>
     <Fact>
     Public Sub AreaSectionFollowsOrientationAndUnusedOnesGo()
-        Dim model = Convert("PortalSAP.sdb", {"PropArea.SetShell_1\tName=SHELL4\tShellType=2\tIncludeDrillingDOF=False\tMatProp=4000Psi\tMatAng=0\tThickness=4\tBending=4", "AreaObj.SetProperty\tName=W1\tPropName=SHELL4"})
+        Dim model = Convert("PortalSAP.sdb", {"PropArea.SetShell_1\tName=SHELL4\tShellType=2\tIncludeDrillingDOF=False\tMatProp=4000Psi\tMatAng=0\tThickness=4\tBending=4", "AreaObj.SetProperty\tName=W1\tPropName=SHELL4",
+            "PropArea.SetPlane\tName=PLN4\tMyType=1\tMatProp=4000Psi\tMatAng=0\tThickness=4\tIncompatible=True", "PointObj.AddCartesian\tx=240\ty=240\tz=0\tName=8", "AreaObj.AddByPoint\tNumberPoints=4\tPoint=3;4;5;8\tName=W2\tPropName=PLN4"})
         AssertHas(model, "AreaObj.SetProperty\tName=F1\tPropName=SHELL8_Slab\t")
         AssertHas(model, "AreaObj.SetProperty\tName=W1\tPropName=SHELL4_Wall\t")
-        Assert.Equal({"SHELL8_Slab", "SHELL4_Wall"}, model.Output.Where(Function(l) l.StartsWith("PropArea.")).Select(Function(l) l.Split(vbTab(0))(1).Substring(5)))
+        AssertHas(model, "AreaObj.SetProperty\tName=W2\tPropName=PLN4_Wall\t")
+        Assert.Equal({"SHELL8_Slab", "SHELL4_Wall", "PLN4_Wall"}, model.Output.Where(Function(l) l.StartsWith("PropArea.")).Select(Function(l) l.Split(vbTab(0))(1).Substring(5)))
     End Sub
 
     ''' <summary>

@@ -728,7 +728,8 @@ Public Class ETABStoSAP
 
         Dim frameSectionType As eFramePropType
         ' First pass: creates every section that stands alone, then copies its stiffness
-        ' modifiers. Sections of the types not listed here are created in the second pass.
+        ' modifiers. Sections of the types not listed here are created in the second pass, and the
+        ' auto select, built-up and variable ones get their modifiers there.
         For i = 0 To numberFrameSections - 1
             myInputModel.PropFrame.GetTypeOAPI(frameSectionNames(i), frameSectionType)
             Select Case frameSectionType
@@ -776,13 +777,13 @@ Public Class ETABStoSAP
             Select Case frameSectionType
 
                 Case eFramePropType.Auto
-                    If TransferFrameAutoSection(frameSectionNames(i)) Then Continue For
+                    If TransferFrameAutoSection(frameSectionNames(i)) Then TransferFrameSectionModifier(frameSectionNames(i))
 
                 Case eFramePropType.BuiltupICoverplate
-                    If TransferFrameBuiltupICoverplateSection(frameSectionNames(i)) Then Continue For
+                    If TransferFrameBuiltupICoverplateSection(frameSectionNames(i)) Then TransferFrameSectionModifier(frameSectionNames(i))
 
                 Case eFramePropType.Variable
-                    If TransferFrameVariableSection(frameSectionNames(i)) Then Continue For
+                    If TransferFrameVariableSection(frameSectionNames(i)) Then TransferFrameSectionModifier(frameSectionNames(i))
 
                 ' Each rectangle or circle is tried as both a beam and a column. Only the rebar
                 ' the input actually holds returns 0 and is copied.
@@ -1983,7 +1984,7 @@ Public Class ETABStoSAP
             If (Not (globalUtil.StrCompX(LineName, MyName))) Then
                 ' The output may assign a different name. The rename is recorded, because later
                 ' assignments look the frame up by its input name.
-                Dim temp As String = "Frame " & MyName & " has been renamed to " & LineName & " \n"
+                Dim temp As String = "Frame " & MyName & " has been renamed to " & LineName & " " & System.Environment.NewLine
                 errorString += temp
             End If
             retVal = True
@@ -2020,7 +2021,7 @@ Public Class ETABStoSAP
             End If
             'Check for renaming; throw error to notify users
             If (Not (globalUtil.StrCompX(LinkName, MyName))) Then
-                Dim temp As String = "Link " & MyName & " has been renamed to " & LinkName & " \n"
+                Dim temp As String = "Link " & MyName & " has been renamed to " & LinkName & " " & System.Environment.NewLine
                 errorString += temp
 
             End If
@@ -2190,7 +2191,7 @@ Public Class ETABStoSAP
             If (hasSpring) Then
 
                 If (myInputModel.PointObj.GetSpringCoupled(MyName, stiffness) = 0) Then
-                    myOutputModel.PointObj.SetSpringCoupled(MyName, stiffness, eItemType.Objects, False)
+                    myOutputModel.PointObj.SetSpringCoupled(MyName, stiffness, eItemType.Objects, True)
                 End If
 
             Else

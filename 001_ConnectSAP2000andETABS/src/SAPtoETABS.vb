@@ -591,7 +591,8 @@ Public Class SAPtoETABS
         End If
 
         ' The first pass creates the standalone shapes and copies each section's modifiers. Types
-        ' not listed here get only the modifier step.
+        ' not listed here get only the modifier step; the auto select, built-up and variable
+        ' sections are made in the second pass, which copies their modifiers then.
         For j = 0 To mySAPFrameSections - 1
             myInputModel.PropFrame.GetTypeOAPI(mySAPFrameSectionNames(j), mType)
             Select Case mType
@@ -639,12 +640,15 @@ Public Class SAPtoETABS
                 Case CSiAPIv1.eFramePropType.Auto
                     Dim retVal As Boolean
                     retVal = TransferFrameAutoSection(mySAPFrameSectionNames(j))
+                    If retVal Then TransferFrameSectionModifier(mySAPFrameSectionNames(j))
                 Case CSiAPIv1.eFramePropType.BuiltupICoverplate
                     Dim retVal As Boolean
                     retVal = TransferFrameBuiltupICoverplateSection(mySAPFrameSectionNames(j))
+                    If retVal Then TransferFrameSectionModifier(mySAPFrameSectionNames(j))
                 Case CSiAPIv1.eFramePropType.Variable
                     Dim retVal As Boolean
                     retVal = TransferFrameVariableSection(mySAPFrameSectionNames(j))
+                    If retVal Then TransferFrameSectionModifier(mySAPFrameSectionNames(j))
                 Case CSiAPIv1.eFramePropType.Rectangular, CSiAPIv1.eFramePropType.Circle
                     Dim retVal1 As Boolean
                     ' Rectangular and circular sections try both beam and column rebar reads. Each
@@ -1584,10 +1588,10 @@ Public Class SAPtoETABS
         Dim Temp_GUID As String
         retError = myInputModel.PropArea.GetPlane(MyName, Temp_PlaneRefType, Temp_MatProp, Temp_MatAng, Temp_Thickness, Temp_Incompatible, Temp_Color, Temp_Notes, Temp_GUID)
         If retError = 0 Then
-            ' Plane properties become membrane slab and wall definitions under the unsuffixed
-            ' input name.
-            retError = myOutputModel.PropArea.SetSlab(MyName, CSiAPIv1.eSlabType.Slab, CSiAPIv1.eShellType.Membrane, Temp_MatProp, Temp_Thickness, -1, "", "")
-            retError = myOutputModel.PropArea.SetWall(MyName, CSiAPIv1.eWallPropType.Specified, CSiAPIv1.eShellType.Membrane, Temp_MatProp, Temp_Thickness, -1, "", "")
+            ' Plane properties become membrane slab and wall definitions under the input name plus
+            ' "_Slab" and "_Wall", the names that TransferAreaSectionPropertyAssignments assigns.
+            retError = myOutputModel.PropArea.SetSlab(MyName + "_Slab", CSiAPIv1.eSlabType.Slab, CSiAPIv1.eShellType.Membrane, Temp_MatProp, Temp_Thickness, -1, "", "")
+            retError = myOutputModel.PropArea.SetWall(MyName + "_Wall", CSiAPIv1.eWallPropType.Specified, CSiAPIv1.eShellType.Membrane, Temp_MatProp, Temp_Thickness, -1, "", "")
             retVal = True
         End If
         Return retVal
@@ -1716,8 +1720,7 @@ Public Class SAPtoETABS
                 retError = myOutputModel.FrameObj.AddByPoint(pointOne, pointTwo, newMemberName, "", MyName)
             End If
             If (globalUtil.StrCompX(newMemberName, MyName) = False) Then
-                ' In Visual Basic, "\n" is a backslash followed by n, not a line break.
-                errorString += "Frame " + MyName + " has been renamed to " + newMemberName + " \n"
+                errorString += "Frame " + MyName + " has been renamed to " + newMemberName + " " + Environment.NewLine
             End If
             retVal = True
         End If
@@ -1745,7 +1748,7 @@ Public Class SAPtoETABS
                 retError = myOutputModel.LinkObj.AddByPoint(pointOne, pointTwo, newLinkName, isSingleJoint, SectName, MyName)
             End If
             If (globalUtil.StrCompX(newLinkName, MyName) = False) Then
-                errorString += "Link " + MyName + " has been renamed to " + newLinkName + " \n"
+                errorString += "Link " + MyName + " has been renamed to " + newLinkName + " " + Environment.NewLine
             End If
             retVal = True
         End If
@@ -1879,7 +1882,7 @@ Public Class SAPtoETABS
         If myInputModel.PointObj.IsSpringCoupled(MyName, bCoupled) = 0 Then
             If bCoupled = True Then
                 If myInputModel.PointObj.GetSpringCoupled(MyName, kPoint) = 0 Then
-                    myOutputModel.PointObj.SetSpringCoupled(MyName, kPoint, CSiAPIv1.eItemType.Objects, False, False)
+                    myOutputModel.PointObj.SetSpringCoupled(MyName, kPoint, CSiAPIv1.eItemType.Objects, True, False)
                 End If
             Else
                 If myInputModel.PointObj.GetSpring(MyName, kPoint) = 0 Then

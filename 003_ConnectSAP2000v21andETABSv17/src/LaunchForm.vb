@@ -15,6 +15,9 @@ Public Class LaunchForm
             connect1 = New ConnectCSiPrograms
         Catch ex As Exception
             MsgBox(String.Format("An error occured while starting the program.{0}", Environment.NewLine) & "Error Message: " & ex.Message)
+            ' Without a connection object neither transfer can run.
+            SAPtoETABSbutton.Enabled = False
+            ETABStoSAPbutton.Enabled = False
         End Try
     End Sub
 

@@ -251,11 +251,11 @@ Public Class SAPtoETABS
 
             Select Case (frametype)
                 Case SAP2000v1.eFramePropType.Auto
-                    TransferFrameAutoSection(myName(i))
+                    If TransferFrameAutoSection(myName(i)) Then TransferFrameSectionModifier(myName(i))
                 Case SAP2000v1.eFramePropType.BuiltupICoverplate
-                    TransferFrameBuiltupICoverplateSection(myName(i))
+                    If TransferFrameBuiltupICoverplateSection(myName(i)) Then TransferFrameSectionModifier(myName(i))
                 Case SAP2000v1.eFramePropType.Variable
-                    TransferFrameVariableSection(myName(i))
+                    If TransferFrameVariableSection(myName(i)) Then TransferFrameSectionModifier(myName(i))
                 ' Both the beam and the column rebar calls run for each rectangular or circular
                 ' section. If either getter returns nonzero, only that part is left uncopied and
                 ' the other call still runs.
@@ -1432,8 +1432,8 @@ Public Class SAPtoETABS
 
         If ret = 0 Then
             'Transfer to ETABS
-            ret = myOutputModel.PropArea.SetSlab(MyName, ETABSv17.eSlabType.Slab, ETABSv17.eShellType.Membrane, myMat, myThickness, -1, "", "")
-            ret = myOutputModel.PropArea.SetWall(MyName, ETABSv17.eWallPropType.Specified, ETABSv17.eShellType.Membrane, myMat, myThickness, -1, "", "")
+            ret = myOutputModel.PropArea.SetSlab(MyName & "_Slab", ETABSv17.eSlabType.Slab, ETABSv17.eShellType.Membrane, myMat, myThickness, -1, "", "")
+            ret = myOutputModel.PropArea.SetWall(MyName & "_Wall", ETABSv17.eWallPropType.Specified, ETABSv17.eShellType.Membrane, myMat, myThickness, -1, "", "")
 
             TransferAreaPlaneProperties = True
         End If
@@ -1586,7 +1586,7 @@ Public Class SAPtoETABS
                 myOutputModel.FrameObj.AddByPoint(Pt1, Pt2, outName, "", MyName)
             End If
             If Not (globalUtil.StrCompX(outName, MyName)) Then
-                errorString = errorString & "Frame " & MyName & " has been renamed to " & outName & " \n"
+                errorString = errorString & "Frame " & MyName & " has been renamed to " & outName & " " & Environment.NewLine
             End If
             TransferLine = True
         End If
@@ -1614,7 +1614,7 @@ Public Class SAPtoETABS
                 myOutputModel.LinkObj.AddByPoint(Pt1, Pt2, outName, bDef, mySection, MyName)
             End If
             If Not (globalUtil.StrCompX(outName, MyName)) Then
-                errorString = errorString & "Link " & MyName & " has been renamed to " & outName & " \n"
+                errorString = errorString & "Link " & MyName & " has been renamed to " & outName & " " & Environment.NewLine
             End If
             TransferLink = True
         End If
@@ -1790,7 +1790,7 @@ Public Class SAPtoETABS
             If hasCoupledSprings Then
                 ret = myInputModel.PointObj.GetSpringCoupled(MyName, mySpringArray)
                 If ret = 0 Then
-                    ret = myOutputModel.PointObj.SetSpringCoupled(MyName, mySpringArray, ETABSv17.eItemType.Objects, False, False)
+                    ret = myOutputModel.PointObj.SetSpringCoupled(MyName, mySpringArray, ETABSv17.eItemType.Objects, True, False)
                 End If
             Else
                 ret = myInputModel.PointObj.GetSpring(MyName, mySpringArray)
@@ -2084,7 +2084,7 @@ Public Class SAPtoETABS
 
         TransferLineSpringAssignments = False
 
-        Dim nameValue As Double = CDbl(MyName)
+        Dim nameValue As Double = Val(MyName)
         ret = myInputModel.FrameObj.GetSpring(MyName, numberItems, springType, KVal, simple, LinearProp, outCPS, direction, dist, NLKe, NLCe, NLDe, csys, angle)
 
         ret = myOutputModel.PropLineSpring.SetLineSpringProp(springPropName, K1, K2, K3, K4, nonlinearOption, Propertysource, PropName, FileName, SpringCardinalPt)

@@ -89,6 +89,7 @@ Public Class ModelStore
                 args(1) = names.ToArray()
                 Return 0
         End Select
+        If name = "SetModifiers" AndAlso Not ItemsOf(collection).Contains(CStr(args(0)), StringComparer.OrdinalIgnoreCase) Then Return 1
         If name.StartsWith("Set") OrElse name.StartsWith("Add") OrElse name = "InitializeNewModel" Then Return Store(collection, method, ps, args)
         If Not (name.StartsWith("Get") OrElse name.StartsWith("Is") OrElse name = "Delete") Then Return 0
         Dim item As String = CStr(args(0))

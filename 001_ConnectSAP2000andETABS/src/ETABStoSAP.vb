@@ -2010,7 +2010,7 @@ Public Class ETABStoSAP
         Dim ret As Integer = myInputModel.LinkObj.GetPoints(MyName, point1, point2)
         retProperty = myInputModel.LinkObj.GetProperty(MyName, property1)
         Dim LinkName As String
-        Dim isAutoPoint As Boolean
+        Dim isAutoPoint As Boolean = globalUtil.StrCompX(point1, point2)
         If (ret = 0) Then
             If (retProperty = 0) Then
                 ' The link property is given by name, so link properties must have been
@@ -3109,7 +3109,7 @@ Public Class ETABStoSAP
         myInputModel.AreaObj.GetSpringAssignment(MyName, springName)
 
         ' The area spring property is read by name. Its three stiffnesses are written below as
-        ' three springs along (1,0,0), (0,1,0) and (0,0,1).
+        ' three springs along local (1,0,0), (0,1,0) and (0,0,1).
         Dim ret As Integer = myInputModel.PropAreaSpring.GetAreaSpringProp(springName, s1, s2, s3, _
                             r3, springOption, soilProfile, endLengthRatio, period, _
                             color, SC, Minv)
@@ -3119,7 +3119,7 @@ Public Class ETABStoSAP
         n = 1
         replace = 3
 
-        Dim cSys As String
+        Dim cSys As String = "Local"
         If (ret = 0) Then
 
             myOutputModel.AreaObj.SetSpring(MyName, n, s1, direction + 1, linkProp, _

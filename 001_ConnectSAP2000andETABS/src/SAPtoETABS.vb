@@ -1740,7 +1740,7 @@ Public Class SAPtoETABS
         Dim retError As Int32
         If pointErr = 0 Then
             Dim newLinkName As String
-            Dim isSingleJoint As Boolean
+            Dim isSingleJoint As Boolean = globalUtil.StrCompX(pointOne, pointTwo)
             'Set member properties
             If SAColor = 0 Then
                 retError = myOutputModel.LinkObj.AddByPoint(pointOne, pointTwo, newLinkName, isSingleJoint, SectName, MyName)

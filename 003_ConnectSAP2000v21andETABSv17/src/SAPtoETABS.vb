@@ -1605,6 +1605,7 @@ Public Class SAPtoETABS
         Dim outName As String
         Dim bDef As Boolean
         ret = myInputModel.LinkObj.GetPoints(MyName, Pt1, Pt2)
+        bDef = globalUtil.StrCompX(Pt1, Pt2)
         noMat = myInputModel.LinkObj.GetProperty(MyName, mySection)
 
         If ret = 0 Then

@@ -48,9 +48,9 @@ Public Class ConnectCSiPrograms
             ofp1.Title = String.Format("Please select the {0} application that you would like to use", program1)
             ' Points the dialog at the usual install folder under Program Files only when that
             ' folder exists.
-            Dim sapPath As String = Path.Combine(System.Environment.GetEnvironmentVariable("PROGRAMFILES"), "Computers and Structures", program1dir)
-            If Directory.Exists(sapPath) Then
-                ofp1.InitialDirectory = sapPath
+            Dim program1Folder As String = Path.Combine(System.Environment.GetEnvironmentVariable("PROGRAMFILES"), "Computers and Structures", program1dir)
+            If Directory.Exists(program1Folder) Then
+                ofp1.InitialDirectory = program1Folder
             End If
             If ofp1.ShowDialog() = DialogResult.OK Then
                 Dim ofd1 As New OpenFileDialog()
@@ -70,9 +70,9 @@ Public Class ConnectCSiPrograms
                         Dim ofp2 As New OpenFileDialog()
                         ofp2.Filter = String.Format("{0}|{0}.exe", program2)
                         ofp2.Title = String.Format("Please select the {0} application that you would like to use", program2)
-                        Dim etabsPath As String = Path.Combine(System.Environment.GetEnvironmentVariable("PROGRAMFILES"), "Computers and Structures", program2dir)
-                        If Directory.Exists(etabsPath) Then
-                            ofp2.InitialDirectory = etabsPath
+                        Dim program2Folder As String = Path.Combine(System.Environment.GetEnvironmentVariable("PROGRAMFILES"), "Computers and Structures", program2dir)
+                        If Directory.Exists(program2Folder) Then
+                            ofp2.InitialDirectory = program2Folder
                         End If
                         If ofp2.ShowDialog() = DialogResult.OK Then
 

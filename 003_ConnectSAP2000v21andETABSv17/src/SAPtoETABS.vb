@@ -1470,7 +1470,7 @@ Public Class SAPtoETABS
         Dim ret As Integer
         Dim number As Integer
         Dim lp() As String
-        Dim dummy As Integer
+        Dim retType As Integer
 
         ret = myInputModel.LoadPatterns.GetNameList(number, lp)
         Dim myLoadType As SAP2000v1.eLoadPatternType
@@ -1478,13 +1478,12 @@ Public Class SAPtoETABS
 
 
         For i = 0 To number - 1
-            ' dummy holds the result of the load-type read. A pattern whose type cannot be read is
-            ' not created.
-            dummy = myInputModel.LoadPatterns.GetLoadType(lp(i), myLoadType)
+            ' A pattern whose type cannot be read is not created.
+            retType = myInputModel.LoadPatterns.GetLoadType(lp(i), myLoadType)
             Dim ret1 As Integer = myInputModel.LoadPatterns.GetSelfWTMultiplier(lp(i), mySWmul)
             ' When the self-weight multiplier cannot be read, the pattern is still created, with
             ' multiplier 0.
-            If dummy = 0 Then
+            If retType = 0 Then
                 If ret1 = 0 Then
                     ' The final True asks Add to create a matching load case as well.
                     ret = myOutputModel.LoadPatterns.Add(lp(i), myLoadType, mySWmul, True)
@@ -2213,16 +2212,16 @@ Public Class SAPtoETABS
         Dim noPatItems As Integer
         Dim FrameName() As String
         Dim LoadPat() As String
-        Dim ThisYpe() As Integer
+        Dim MyType() As Integer
         Dim Temperature() As Double
         Dim SectionName() As String
 
         TransferLineLoadTemperatureAssignments = False
-        ret = myInputModel.FrameObj.GetLoadTemperature(MyName, noPatItems, FrameName, LoadPat, ThisYpe, Temperature, SectionName, SAP2000v1.eItemType.Objects)
+        ret = myInputModel.FrameObj.GetLoadTemperature(MyName, noPatItems, FrameName, LoadPat, MyType, Temperature, SectionName, SAP2000v1.eItemType.Objects)
 
         If ret = 0 And noPatItems > 0 Then
             For j = 0 To noPatItems - 1
-                ret = myOutputModel.FrameObj.SetLoadTemperature(MyName, LoadPat(j), ThisYpe(j), Temperature(j), SectionName(j), False, ETABSv17.eItemType.Objects)
+                ret = myOutputModel.FrameObj.SetLoadTemperature(MyName, LoadPat(j), MyType(j), Temperature(j), SectionName(j), False, ETABSv17.eItemType.Objects)
             Next
             TransferLineLoadTemperatureAssignments = True
         End If
@@ -2650,39 +2649,39 @@ Public Class SAPtoETABS
         Dim noPatItems As Integer
         Dim AreaName() As String
         Dim LoadPat() As String
-        Dim ThisYpe() As Integer
+        Dim MyType() As Integer
         Dim SectionName() As String
         Dim Temperature() As Double
         Dim Replace As Boolean = False
         TransferAreaLoadTemperatureAssignments = False
 
-        ret = myInputModel.AreaObj.GetLoadTemperature(MyName, noPatItems, AreaName, LoadPat, ThisYpe, Temperature, SectionName, SAP2000v1.eItemType.Objects)
+        ret = myInputModel.AreaObj.GetLoadTemperature(MyName, noPatItems, AreaName, LoadPat, MyType, Temperature, SectionName, SAP2000v1.eItemType.Objects)
 
         If ret = 0 And noPatItems > 0 Then
             For j = 0 To noPatItems - 1
-                ret = myOutputModel.AreaObj.SetLoadTemperature(MyName, LoadPat(j), ThisYpe(j), Temperature(j), SectionName(j), Replace, ETABSv17.eItemType.Objects)
+                ret = myOutputModel.AreaObj.SetLoadTemperature(MyName, LoadPat(j), MyType(j), Temperature(j), SectionName(j), Replace, ETABSv17.eItemType.Objects)
             Next
             TransferAreaLoadTemperatureAssignments = True
         End If
     End Function
 
     ''' <summary>
-    ''' Each item's pattern, ThisYpe and value go across unchanged.
+    ''' Each item's pattern, MyType and value go across unchanged.
     ''' </summary>
     Private Function TransferAreaLoadWindPressureAssignments(ByVal MyName As String) As Boolean
         Dim ret As Integer
         Dim noPatItems As Integer
         Dim AreaName() As String
         Dim LoadPat() As String
-        Dim ThisYpe() As Integer
+        Dim MyType() As Integer
         Dim Value() As Double
 
         TransferAreaLoadWindPressureAssignments = False
-        ret = myInputModel.AreaObj.GetLoadWindPressure(MyName, noPatItems, AreaName, LoadPat, ThisYpe, Value, SAP2000v1.eItemType.Objects)
+        ret = myInputModel.AreaObj.GetLoadWindPressure(MyName, noPatItems, AreaName, LoadPat, MyType, Value, SAP2000v1.eItemType.Objects)
 
         If ret = 0 And noPatItems > 0 Then
             For j = 0 To noPatItems - 1
-                ret = myOutputModel.AreaObj.SetLoadWindPressure(MyName, LoadPat(j), ThisYpe(j), Value(j), ETABSv17.eItemType.Objects)
+                ret = myOutputModel.AreaObj.SetLoadWindPressure(MyName, LoadPat(j), MyType(j), Value(j), ETABSv17.eItemType.Objects)
             Next
             TransferAreaLoadWindPressureAssignments = True
         End If

@@ -78,9 +78,11 @@ Public Class ConversionTests
     <InlineData("PortalSAP.sdb")>
     <InlineData("PortalETABS.edb", "AreaObj.SetSpring\tName=F1\tSpringType=1\tK=0.1\tSimpleType=1\tLinkProp=\tFace=-1\tLocalOneType=3\tDir=0\tOutward=False\tVec=0;0;1\tAng=0\tReplace=False\tCSys=Local\t")>
     Public Sub ModifiersSpringsAndOneJointLinksCarryOver(input As String, ParamArray expected As String())
-        Dim model = Convert(input, {"PropFrame.SetAutoSelectSteel\tName=AUTO1\tNumberSections=2\tSectName=W14X90;HSS8X8\tAutoStartSection=W14X90\tNotes=\tGUID=", "PropFrame.SetModifiers\tName=AUTO1\tValue=1;1;1;0.5;1;1;1;1;1", "PointObj.SetSpringCoupled\tName=2\tK=1;0;0;0;0;0;2;0;0;0;0;3;0;0;0;4;0;0;5;0;6\tItemType=Objects\tIsLocalCSys=True",
+        Dim modifiers As String = "PropFrame.SetModifiers\tName=AUTO1\tValue=1;1;1;0.5;1;1;1;1;1"
+        Dim coupledSpring As String = "PointObj.SetSpringCoupled\tName=2\tK=1;0;0;0;0;0;2;0;0;0;0;3;0;0;0;4;0;0;5;0;6\tItemType=Objects\tIsLocalCSys=True"
+        Dim model = Convert(input, {"PropFrame.SetAutoSelectSteel\tName=AUTO1\tNumberSections=2\tSectName=W14X90;HSS8X8\tAutoStartSection=W14X90\tNotes=\tGUID=", modifiers, coupledSpring,
             "LinkObj.AddByPoint\tPoint1=1\tPoint2=1\tName=L2\tIsSingleJoint=True\tPropName=LIN1", "PropAreaSpring.SetAreaSpringProp\tName=AS1\tU1=0\tU2=0\tU3=0.1\tNonlinearOption3=0", "AreaObj.SetSpringAssignment\tName=F1\tSpringProp=AS1"})
-        For Each line In expected.Concat({"PropFrame.SetModifiers\tName=AUTO1\tValue=1;1;1;0.5;1;1;1;1;1", "PointObj.SetSpringCoupled\tName=2\tK=1;0;0;0;0;0;2;0;0;0;0;3;0;0;0;4;0;0;5;0;6\tItemType=Objects\tIsLocalCSys=True", "LinkObj.AddByPoint\tPoint1=1\tPoint2=1\tName=L2\tIsSingleJoint=True\t"})
+        For Each line In expected.Concat({modifiers, coupledSpring, "LinkObj.AddByPoint\tPoint1=1\tPoint2=1\tName=L2\tIsSingleJoint=True\t"})
             AssertHas(model, line)
         Next
     End Sub
